@@ -5,6 +5,78 @@ Partial Friend Class ATU_ConvBD
     Inherits VBLibrary.VB6Form
 
     ''' <summary>
+    ''' Fills TPLOGRAD from the template connection (STRU) into HCNX, but only when the target is
+    ''' empty; service 627 clears it first. Returns False after showing the error in a message box.
+    ''' </summary>
+    Private Function fDBCopiaTabPrivativas627() As Boolean
+        On Error GoTo error_Renamed
+        Dim mSQL As String = ""
+        Dim rs As Recordset
+        Dim mTab As String = "TPLOGRAD"
+        Dim mInserts As String = ""
+        MousePointer = VBRUN.MousePointerConstants.vbHourglass
+        DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
+        Dim mRetProgresso As Short = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+        If DBAtuLib.I_iNroServico = 627 Then
+            mSQL = "DELETE FROM " + mTab
+            DBAtuLib.HCNX.Cnx.Execute(mSQL)
+        End If
+        mSQL = "SELECT * FROM " + mTab
+        rs = DBAtuLib.HCNX.Cnx.Execute(mSQL, , 0)
+        If rs.EOF Then
+            mSQL = "SELECT * FROM " + mTab
+            rs = DBAtuLib.STRU.Cnx.Execute(mSQL, , 0)
+            If DBAtuLib.HCNX.BDTipo = 1 Then
+                mInserts = "Begin "
+            End If
+            Dim mContador As Short = 0
+            Do While Not rs.EOF
+                mInserts = mInserts + "INSERT INTO " + mTab
+                mInserts = mInserts + " VALUES ("
+                mInserts = mInserts + fChecaCampo("" & rs.Fields("cadCodDetAssunto").Value, 10)
+                mInserts = mInserts + "," + fChecaCampo("" & rs.Fields("cadDenominacao").Value, 10)
+                mInserts = mInserts + "," + fChecaCampo("" & rs.Fields("cadreserva").Value, 10)
+                mInserts = mInserts + "," + fChecaCampo("" & rs.Fields("cadCodRais").Value, 10) + ")"
+                If DBAtuLib.HCNX.BDTipo = 0 Then
+                    DBAtuLib.HCNX.Cnx.Execute(mInserts)
+                    mInserts = ""
+                Else
+                    mContador = mContador + 1
+                    mInserts = mInserts + ";"
+                    If mContador = 50 Then
+                        If DBAtuLib.HCNX.BDTipo = 1 Then
+                            mInserts = mInserts + "End;"
+                        End If
+                        DBAtuLib.HCNX.Cnx.Execute(mInserts)
+                        mInserts = ""
+                        If DBAtuLib.HCNX.BDTipo = 1 Then
+                            mInserts = "Begin "
+                        End If
+                        mContador = 0
+                    End If
+                End If
+                rs.MoveNext()
+                VB6Methods.DoEvents6()
+            Loop
+            ' Sends the rows left after the last full batch, for every type that batches.
+            If Trim(mInserts) <> "" And UCase(Trim(mInserts)) <> "BEGIN" Then
+                If DBAtuLib.HCNX.BDTipo = 1 Then
+                    mInserts = mInserts + "End;"
+                End If
+                DBAtuLib.HCNX.Cnx.Execute(mInserts)
+            End If
+        End If
+        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 100)
+        fDBCopiaTabPrivativas627 = True
+error_Exit:
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
+        Exit Function
+error_Renamed:
+        VB6Methods.MsgBox6("(" & Err().Number & ")-" & Err().Description, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 627")
+        fDBCopiaTabPrivativas627 = False
+        Resume error_Exit
+    End Function
+    ''' <summary>
     ''' Fills SAU_TUSS from the template connection (STRU) into HCNX, but only when the target is
     ''' empty. Returns False after showing the error in a message box.
     ''' </summary>

@@ -30,6 +30,7 @@ Partial Friend Class ATU_ConvBD
 		Me.lblServPack = New VBLibrary.VB6Label()
 		Me.Label1 = New VBLibrary.VB6Label()
 		Me.cmdAlteraServico = New VBLibrary.VB6CommandButton()
+		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
 		Me.frBDEstrutura.SuspendLayout
 		CType(Me.stBar,System.ComponentModel.ISupportInitialize).BeginInit
 		Me.stBar_Control.SuspendLayout
@@ -428,5 +429,6 @@ End Sub
     Public WithEvents stBar_Control As System.Windows.Forms.StatusStrip
     Public WithEvents stBar_Panel1 As System.Windows.Forms.ToolStripStatusLabel
     Public WithEvents cmdAlteraServico As VBLibrary.VB6CommandButton
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 #End Region 
 End Class

@@ -3,6 +3,16 @@ Option Explicit On
 Module DBAtuLib
 
     Public Const DB_SYSTEMOBJECT As Integer = -2147483646
+
+    ' Tipos de dado do dicionário (números de tipo de campo do DAO)
+    Public Const TDB_SInteger As Short = 3
+    Public Const TDB_Inteiro As Short = 4
+    Public Const TDB_Decimal As Short = 6
+    Public Const TDB_Numerico As Short = 7
+    Public Const TDB_Data As Short = 8
+    Public Const TDB_VChar As Short = 10
+    Public Const TDB_Blob As Short = 11
+    Public Const TDB_LVChar As Short = 12
     Public UsuarioControle As Boolean
 
     ''' <summary>

@@ -159,6 +159,14 @@ Friend Class MDIDBAtuMgr
 
     End Sub
 
+    Private Sub sLogin()
+        sConecta()
+
+        If HCNX.BDAberto Then
+            ATU_Login.Show(1)
+        End If
+    End Sub
+
     Private Sub sConecta()
         Try
             Dim oCnxMgr As New CRCnxMgr80.CRGerenciadorConexao
