@@ -464,11 +464,12 @@ L1:
 
         STRU.Cnx = Nothing
 
-        ' These shared objects are released when this window closes.
-        gobjSvcPck = Nothing
-        oLib = Nothing
-        oProgresso = Nothing
-        oRegistry = Nothing
+        ' These shared objects are replaced when this window closes; VB6's As New re-created them
+        ' on their next use.
+        gobjSvcPck = New CRSvcPack.CRServicePack
+        oLib = New CRLib80.CRBiblioteca
+        oProgresso = New CRProg80.CRProgresso
+        oRegistry = New CRRegMgr80.CRRegistry
     End Sub
 
     Private Sub cmdAlteraServico_Click() Handles cmdAlteraServico.Click

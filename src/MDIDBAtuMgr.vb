@@ -198,6 +198,7 @@ Friend Class MDIDBAtuMgr
                     HCNX.DSN = oCfgReg.FonteDados
                     HCNX.BDCnxStr = .CR_BDCnxString
                     HCNX.BDTipo = oCfgReg.TipoBD
+                    HCNX.BDModelo = I_vBDNome(HCNX.BDTipo)
                     HCNX.UsrID = oCfgReg.UserID
                     HCNX.UsrPWD = oCfgReg.UserPWD
 

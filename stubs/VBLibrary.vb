@@ -279,7 +279,14 @@ Namespace VBLibrary
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
+        ''' <summary>A panel whose Tag says AutoSize 1 (VB6's sbrSpring) takes the rest of the bar.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            For Each panel As ToolStripItem In StatusStrip.Items
+                If VB6Button.TagValue(panel.Tag, "AutoSize") = "1" Then
+                    CType(panel, ToolStripStatusLabel).Spring = True
+                    panel.AutoSize = True
+                End If
+            Next
         End Sub
     End Class
 

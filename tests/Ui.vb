@@ -1,5 +1,6 @@
 ' Drives the program's windows for the tests: answers its message boxes and acts on each window
 ' that waits for the user (a modal form, or the main window's own message loop).
+Imports System.Diagnostics
 Imports VBLibrary
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -56,4 +57,40 @@ Friend Module Ui
     Public Sub ClickSair(ByVal bar As CRToolBar80.CRTBAR)
         CType(bar.Controls(0), ToolStrip).Items(0).PerformClick()
     End Sub
+    ''' <summary>Puts the databases back as the setup leaves them (mode "access": the Access-type customer).</summary>
+    Public Sub Setup(Optional ByVal mode As String = "")
+        Dim dir As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(dir.FullName, "stubs", "setup.sh"))
+            dir = dir.Parent
+        Loop
+        Using p As Process = Process.Start(New ProcessStartInfo("bash", "stubs/setup.sh " & mode) With {.WorkingDirectory = dir.FullName, .UseShellExecute = False})
+            p.WaitForExit()
+            Assert.Equal(0, p.ExitCode)
+        End Using
+    End Sub
+
+    ''' <summary>The first column of the first row of a query on the customer database.</summary>
+    Public Function Scalar(ByVal sql As String, Optional ByVal dsn As String = "HUMANUS") As Object
+        Using cnx As New Data.Odbc.OdbcConnection("DSN=" & dsn & ";UID=humanus;PWD=humanus")
+            cnx.Open()
+            Using cmd As New Data.Odbc.OdbcCommand(sql, cnx)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Logs in from the main window's Login menu with the given user and password.</summary>
+    Public Sub Login(ByVal m As MDIDBAtuMgr, ByVal user As String, ByVal password As String)
+        OnShow(Of ATU_Login)(Sub(f)
+                                 f.txUserID.Text = user
+                                 f.txUserPWD.Text = password
+                                 f.cmdLogin.PerformClick()
+                             End Sub)
+        m.mnuArqOpc(0).PerformClick()
+    End Sub
+
+    ''' <summary>The update window open in the main window, or Nothing.</summary>
+    Public Function ConvBD(ByVal m As MDIDBAtuMgr) As ATU_ConvBD
+        Return m.MdiChildren.OfType(Of ATU_ConvBD)().SingleOrDefault()
+    End Function
 End Module
