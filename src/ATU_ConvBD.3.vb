@@ -107,7 +107,7 @@ error_Renamed:
             rs = DBAtuLib.STRU.Cnx.Execute(mSQL, , 0)
             mInserts = ""
             ' BDTipo 0 runs each INSERT on its own. BDTipo 1 wraps a batch in "Begin ... End;".
-            ' BDTipo 2 sends batches joined by ";" with no wrapper.
+            ' Every other BDTipo sends batches joined by ";" with no wrapper.
             If DBAtuLib.HCNX.BDTipo = 1 Then
                 mInserts = "Begin "
             End If
@@ -166,7 +166,7 @@ error_Renamed:
                 ' copies.
                 VB6Methods.DoEvents6()
             Loop
-            If DBAtuLib.HCNX.BDTipo = 1 Or DBAtuLib.HCNX.BDTipo = 2 Then
+            If DBAtuLib.HCNX.BDTipo <> 0 Then
                 ' Sends the rows left after the last full batch. The buffer can hold only the bare
                 ' "Begin " when there were no rows or the row count was an exact multiple of the
                 ' batch size; that empty block is skipped.
@@ -268,7 +268,7 @@ error_Renamed:
                     rs.MoveNext()
                     VB6Methods.DoEvents6()
                 Loop
-                If DBAtuLib.HCNX.BDTipo = 1 Or DBAtuLib.HCNX.BDTipo = 2 Then
+                If DBAtuLib.HCNX.BDTipo <> 0 Then
                     If Trim(mInserts) <> "" And UCase(Trim(mInserts)) <> "BEGIN" Then
                         If DBAtuLib.HCNX.BDTipo = 1 Then
                             mInserts = mInserts + "End;"
@@ -347,7 +347,7 @@ error_Renamed:
                 rs.MoveNext()
                 VB6Methods.DoEvents6()
             Loop
-            If DBAtuLib.HCNX.BDTipo = 1 Or DBAtuLib.HCNX.BDTipo = 2 Then
+            If DBAtuLib.HCNX.BDTipo <> 0 Then
                 If Trim(mInserts) <> "" And UCase(Trim(mInserts)) <> "BEGIN" Then
                     If DBAtuLib.HCNX.BDTipo = 1 Then
                         mInserts = mInserts + "End;"
@@ -409,7 +409,7 @@ error_Renamed:
                 rs.MoveNext()
                 VB6Methods.DoEvents6()
             Loop
-            If DBAtuLib.HCNX.BDTipo = 1 Or DBAtuLib.HCNX.BDTipo = 2 Then
+            If DBAtuLib.HCNX.BDTipo <> 0 Then
                 If Trim(mInserts) <> "" And UCase(Trim(mInserts)) <> "BEGIN" Then
                     If DBAtuLib.HCNX.BDTipo = 1 Then
                         mInserts = mInserts + "End;"

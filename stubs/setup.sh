@@ -1,8 +1,9 @@
 #!/usr/bin/env bash
 # Stand-in for the program's installer: installs the Debian packages the program and its tests
 # need, registers the install folders in Mono's registry (HKLM\SOFTWARE\Humanus\8.0\Aplicativo:
-# DirSistema, DirTemp), (re)creates the customer database with its ODBC DSN and registers the
-# connection (...\Humanus\8.0\Conexao). Run as root; running it again puts the databases back.
+# DirSistema, DirTemp), builds the structure database HumBDIni77.mdb there (SQLite), (re)creates
+# the customer database with its ODBC DSN and registers the connection
+# (...\Humanus\8.0\Conexao). Run as root; running it again puts the databases back.
 #   bash stubs/setup.sh          PostgreSQL customer (DSN HUMANUS, TipoBD 3)
 #   bash stubs/setup.sh access   Access-type customer on an SQLite file (DSN HUMANUS_ACCESS, TipoBD 0)
 set -euo pipefail
@@ -26,6 +27,8 @@ regkey() {
 }
 
 mkdir -p "$dirsis/help" "$dirsis/temp"
+rm -f "$dirsis/HumBDIni77.mdb"
+cat "$top/db/schema.sql" "$here/estrutura.sql" | sqlite3 "$dirsis/HumBDIni77.mdb"
 regkey 'SOFTWARE\Humanus\8.0\Aplicativo' "DirSistema=$dirsis" "DirTemp=$dirsis/temp"
 
 odbcinst -i -s -l -r >/dev/null <<ODBC

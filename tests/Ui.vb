@@ -8,18 +8,23 @@ Imports VBLibrary
 Friend Module Ui
     ''' <summary>The prompts of the message boxes shown, in order; each is answered OK.</summary>
     Public ReadOnly Prompts As New List(Of String)
+    ''' <summary>Their titles, in the same order.</summary>
+    Public ReadOnly Titles As New List(Of String)
     Private ReadOnly actions As New Dictionary(Of Type, Action(Of VB6Form))
     Private failure As Exception
 
     Public Sub Reset()
         Prompts.Clear()
+        Titles.Clear()
         actions.Clear()
         failure = Nothing
         VB6Methods.MsgBoxHandler = Function(prompt, title)
                                        Prompts.Add(prompt)
+                                       Titles.Add(title)
                                        Return MsgBoxResult.Ok
                                    End Function
         VB6Form.ShowHandler = AddressOf Act
+        VB6CommonDialog.OpenHandler = Nothing
     End Sub
 
     ''' <summary>What to do with a window of type T when it waits for the user.</summary>
