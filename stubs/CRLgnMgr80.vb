@@ -1,5 +1,6 @@
 ' Stand-in for the maker's sign-in service (CRLgnMgr80). The service itself is not rebuilt: users
-' are looked up in the CR_USUARIO table of the customer database (stubs/stubs.sql).
+' are looked up in the CR_USUARIO table of the customer database (stubs/stubs.sql). Also the
+' stand-in for the maker's data-access helpers (CRLibFAD80), whose options come from the registry.
 
 Namespace CRLgnMgr80
 
