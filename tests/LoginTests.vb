@@ -58,4 +58,18 @@ Public Class LoginTests
                            End Sub)
         Assert.Equal(21, CInt(Ui.Scalar("SELECT ctlUltimoServico FROM CR_CONTROLE")))
     End Sub
+
+    <Fact>
+    Public Sub SairButtonsOfLoginAndUpdateWindowCloseThem()
+        Ui.StartMain("21", Sub(m)
+                               Ui.OnShow(Of ATU_Login)(Sub(f) Ui.ClickSair(f.CRTBAR1))
+                               m.mnuArqOpc(0).PerformClick()
+                               Assert.False(DBAtuLib.HCNX.BDAberto)
+                               Assert.False(m.mnuOperacao.Enabled)
+                               Ui.Login(m, "ADMIN", "admin")
+                               Ui.ClickSair(Ui.ConvBD(m).CRTBAR1)
+                               Assert.Null(Ui.ConvBD(m))
+                           End Sub)
+        Assert.Empty(Ui.Prompts)
+    End Sub
 End Class
