@@ -27,6 +27,7 @@ CREATE TABLE NVLIDIOM (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255
 CREATE TABLE NVLIDMEN (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
 CREATE TABLE NVLIDMES (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
 CREATE TABLE NVLIDMFA (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
+CREATE TABLE NVLIDMLE (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
 CREATE TABLE PROCDIAG (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
 CREATE TABLE PRPLADOC (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));
 CREATE TABLE RBSOCIAL (cadCodDetAssunto VARCHAR(255), cadDenominacao VARCHAR(255), cadreserva VARCHAR(255));

@@ -190,7 +190,7 @@ error_Renamed:
         Resume error_Exit
     End Function
     ''' <summary>
-    ''' Copies six language tables that share the same three columns, in the order cadCodDetAssunto,
+    ''' Copies seven language tables that share the same three columns, in the order cadCodDetAssunto,
     ''' cadDenominacao, cadReserva. Each table is copied only if it is empty in the target. There is
     ''' no delete step here.
     ''' </summary>
@@ -203,7 +203,7 @@ error_Renamed:
         Dim mInserts As String = ""
         Dim mRetProgresso As Short
         MousePointer = VBRUN.MousePointerConstants.vbHourglass
-        For i As Short = 1 To 6
+        For i As Short = 1 To 7
             Select Case i
                 Case 1
                     mTab = "AREA"

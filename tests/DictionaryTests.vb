@@ -81,6 +81,7 @@ Public Class DictionaryTests
     <InlineData("659", "SAU_CIPA_DIMEN", False, 2)>
     <InlineData("699", "SAU_TUSS", True, 120)>
     <InlineData("857", "AREA", False, 1)>
+    <InlineData("858", "NVLIDMLE", False, 1)>
     Public Sub SpecificServicesRunOnlyTheirOwnCopy(ByVal servico As String, ByVal tabela As String, ByVal comLinhaDoCliente As Boolean, ByVal esperado As Integer)
         If comLinhaDoCliente Then Ui.Scalar("INSERT INTO " & tabela & " (" & If(tabela = "SAU_TUSS", "Codigo", "cadCodDetAssunto") & ") VALUES ('999')")
         Atualiza(servico, Estrutura, Sub(f) Assert.Equal("Concluido com sucesso!", f.stBar.Panels(1).Text))
