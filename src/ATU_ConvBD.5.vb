@@ -23,6 +23,7 @@ Partial Friend Class ATU_ConvBD
     Private Sub cmdAtualiza_Click() Handles cmdAtualiza.Click
 		
 		On Error GoTo ErroAtualiza
+		Dim lfConcluido As Boolean
 		
 		stBar.Panels(1).Text = ""
 		cmdAlteraServico.Enabled = False
@@ -44,6 +45,9 @@ Partial Friend Class ATU_ConvBD
 		I_sTSDADOS = txTblSpcData.Text
 		I_sTSINDEX = txTblSpcIdx.Text
 		
+		' Off while the service runs: the copies yield to the message loop, where a second click
+		' would start the run again inside this one.
+		cmdAtualiza.Enabled = False
 		Screen6.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 		stBar.Panels(1).Text = "Convertendo..."
 		
@@ -147,8 +151,9 @@ Partial Friend Class ATU_ConvBD
 		End If
 		
 		stBar.Panels(1).Text = "Concluido com sucesso!"
-		' The button is disabled only after success, so a failed run can be started again.
+		' The button stays disabled only after success, so a failed run can be started again.
 		cmdAtualiza.Enabled = False
+		lfConcluido = True
 		
 		oAudit.CR_Registra("Atualização de Banco de Dados - Atualiza Serviço: " & CStr(I_iNroServico) & "  Atualiza Dicionário: " & IIf(I_fAtualizaDicion, "Sim", "Não"))
 		
@@ -158,6 +163,7 @@ FimAtualiza:
 		
 		oProgresso.CR_Termina()
 		cmdAlteraServico.Enabled = True
+		cmdAtualiza.Enabled = Not lfConcluido
 		Screen6.MousePointer = VBRUN.MousePointerConstants.vbDefault
 		
 		Exit Sub

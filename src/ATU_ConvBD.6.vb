@@ -284,11 +284,12 @@ L1:
 10005:  Dim liServPack As Short
         ' Only version "770" goes on; older databases are refused. A service already applied, or
         ' service 1, is refused too. Below service 500 the number must be the last applied plus
-        ' one, unless the database has none yet. The form's current enabled state is kept when a
-        ' check fails.
+        ' one, unless the database has none yet. Atualiza, the dictionary box and the structure
+        ' frame start off here, so a refused service keeps them off.
         Dim lsMsgBox As String = ""
-10010:
-10015:
+10010:  cmdAtualiza.Enabled = False
+10015:  chkAtuDicion.Enabled = False
+        frBDEstrutura.Enabled = False
 10020:  stBar.Panels(1).Text = ""
 10025:  STRU.BDAberto = False
 10030:  gobjSvcPck = New CRSvcPack.CRServicePack

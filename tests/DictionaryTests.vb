@@ -91,6 +91,18 @@ Public Class DictionaryTests
     End Sub
 
     <Fact>
+    Public Sub ASecondClickOnAtualizaWhileItCopiesDoesNotRunItAgain()
+        ComDicionario("857", Sub(f)
+                                 VB6CommonDialog.OpenHandler = Function(d) Estrutura
+                                 f.cmdBuscaBDEstrutura.PerformClick()
+                                 f.BeginInvoke(New MethodInvoker(AddressOf f.cmdAtualiza.PerformClick))
+                                 f.cmdAtualiza.PerformClick()
+                                 Assert.Equal("Concluido com sucesso!", f.stBar.Panels(1).Text)
+                             End Sub)
+        Assert.Equal(1, Contagem("AREA"))
+    End Sub
+
+    <Fact>
     Public Sub AccessTypeCustomerAlsoAllowsEmptyStrings()
         Try
             Ui.Setup("access")

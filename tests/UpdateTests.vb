@@ -10,9 +10,19 @@ Public Class UpdateTests
     Public Sub UpdateWindowRefusesAppliedAndOutOfSequenceServices(ByVal servico As String, ByVal prompt As String)
         Ui.StartMain(servico, Sub(m)
                                   Ui.Login(m, "ADMIN", "admin")
-                                  Assert.False(Ui.ConvBD(m).cmdAtualiza.Enabled)
+                                  Dim f As ATU_ConvBD = Ui.ConvBD(m)
+                                  Assert.False(f.cmdAtualiza.Enabled)
+                                  ' A refused change after an accepted one turns Atualiza off again.
+                                  For Each nro In {"21", servico}
+                                      Ui.OnShow(Of ATU_Parametros)(Sub(p)
+                                                                       p.txNroServico.Text = nro
+                                                                       p.cmdContinue.PerformClick()
+                                                                   End Sub)
+                                      f.cmdAlteraServico.PerformClick()
+                                      Assert.Equal(nro = "21", f.cmdAtualiza.Enabled)
+                                  Next
                               End Sub)
-        Assert.Equal({prompt}, Ui.Prompts)
+        Assert.Equal({prompt, prompt}, Ui.Prompts)
     End Sub
 
     <Fact>
