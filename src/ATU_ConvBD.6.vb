@@ -487,11 +487,13 @@ L1:
         Else
             Exit Sub
         End If
-        ' The command must hold "SERV=" with a space somewhere after it, and the number is read
-        ' between them. For "SERV=12 DIC=S", liInicio is 1 and liFim is 8, so Mid(lsCommand, 6, 2)
-        ' gives "12".
+        ' The number is read from after "SERV=" to the next space or the end; without "SERV=" the
+        ' current service is kept. For "SERV=12 DIC=S", liInicio is 1 and liFim is 8, so
+        ' Mid(lsCommand, 6, 2) gives "12".
         liInicio = InStr(lsCommand, "SERV=")
+        If liInicio = 0 Then Exit Sub
         liFim = InStr(liInicio, lsCommand, " ")
+        If liFim = 0 Then liFim = Len(lsCommand) + 1
         I_iNroServico = CShort(Mid(lsCommand, liInicio + 5, liFim - (liInicio + 5)))
 
         ' The flag is reset so that only "DIC=S" turns it on. A missing DIC= or any other letter

@@ -31,8 +31,9 @@ Friend Partial Class ATU_Parametros
             txNroServico.SetFocus()
             Exit Sub
         End If
-        ' The typed text is appended as entered, so 12 with the box checked gives "SERV=12 DIC=S".
-        I_sCommand = "SERV=" & txNroServico.Text
+        ' The typed number is appended without surrounding spaces, so 12 with the box checked gives
+        ' "SERV=12 DIC=S".
+        I_sCommand = "SERV=" & Trim(txNroServico.Text)
 
         If chkAtualizaDicionario.Value = 1 Then
             I_sCommand = I_sCommand & " DIC=S"

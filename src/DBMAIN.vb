@@ -3,7 +3,7 @@ Option Explicit On
 Module DBMAIN
 
     Public Sub Main()
-        On Error Resume Next
+        On Error GoTo L1
         Application.EnableVisualStyles()
 
         Dim j As Short
@@ -23,8 +23,9 @@ Module DBMAIN
         'LOCALIZA SERVICO
         IPOSICAO = InStr(sCommand, "SERV=")
         IPOSICAO2 = InStr(IPOSICAO, sCommand, " ")
-        ' The service number runs from after "SERV=" to the next space. "SERV=3 DIC=S" gives
-        ' Mid(s, 6, 1) = "3".
+        If IPOSICAO2 = 0 Then IPOSICAO2 = Len(sCommand) + 1
+        ' The service number runs from after "SERV=" to the next space or the end. "SERV=3 DIC=S"
+        ' gives Mid(s, 6, 1) = "3".
         I_iNroServico = CShort(Mid(sCommand, IPOSICAO + 5, IPOSICAO2 - (IPOSICAO + 5)))
 
         I_fAtualizaDicion = False
@@ -67,7 +68,11 @@ Module DBMAIN
 
         '    REDIRECIONA PARA O MODULO DE ATUALIZACAO DE ESTRUTURAS DO PRODUTO
         MDIDBAtuMgr.Show(0)
+        Exit Sub
 
+L1:
+        ' A failure while starting ends the program instead of going on without its service or paths.
+        VBLibrary.VB6Methods.MsgBox6("(" & Err.Number & ")-" & Err.Description, MsgBoxStyle.Critical, "Inicialização")
     End Sub
 
 

@@ -9,7 +9,7 @@ Public Class StartTests
     Public Sub ParametrosRefusesBadNumbersThenMainWindowOpensWithLoginAndSairOnly()
         Dim mainSeen As Boolean
         Ui.OnShow(Of ATU_Parametros)(Sub(f)
-                                         For Each nro In {"abc", "", "1", "21"}
+                                         For Each nro In {"abc", "", "1", " 21"}
                                              f.txNroServico.Text = nro
                                              f.cmdContinue.PerformClick()
                                          Next
@@ -52,18 +52,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub WithoutInstallFolderTheProgramSaysItIsNotInstalledAndEnds()
+    Public Sub WithoutAReadableInstallFolderTheProgramSaysSoAndEnds()
         Dim mainSeen As Boolean
         Using key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Humanus\8.0\Aplicativo")
             Dim saved As Object = key.GetValue("DirSistema")
-            key.DeleteValue("DirSistema", False)
             Try
+                key.DeleteValue("DirSistema", False)
+                Ui.StartMain("21", Sub(m) mainSeen = True)
+                ' A value that is not a string can't be read as the folder.
+                key.SetValue("DirSistema", New String() {"/opt/humanus"})
                 Ui.StartMain("21", Sub(m) mainSeen = True)
             Finally
                 key.SetValue("DirSistema", saved)
             End Try
         End Using
         Assert.False(mainSeen)
-        Assert.Equal({"Versão 8.0 do Humanus não está instalada!"}, Ui.Prompts)
+        Assert.Equal("Versão 8.0 do Humanus não está instalada!", Ui.Prompts(0))
+        Assert.StartsWith("(13)-", Ui.Prompts(1))
+        Assert.Equal({"Inicialização", "Inicialização"}, Ui.Titles)
     End Sub
 End Class
