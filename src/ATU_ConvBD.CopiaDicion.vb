@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
 Imports VBLibrary
-Imports VBLibrary.VB6
 Imports System.ComponentModel
 Partial Friend Class ATU_ConvBD
 	Inherits VBLibrary.VB6Form
@@ -20,7 +19,7 @@ Partial Friend Class ATU_ConvBD
         ' Any failure, including an insert the target rejects, jumps to the handler, which shows
         ' the error number and description and returns False.
         On Error GoTo Erro_Executar_SQL
-        Me.MousePointer = PCMouseConstants.MOUSEPOINTER_HOURGLASS
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 
         '--------------------------------------------------------------------------
         'Copiando do Estrutura para as bases do DocImage
@@ -275,7 +274,7 @@ Partial Friend Class ATU_ConvBD
 Exit_Executar_SQL:
 
         ' Both success and error paths pass here, so the hourglass cursor is always restored.
-        Me.MousePointer = PCMouseConstants.MOUSEPOINTER_DEFAULT
+        Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
 
         Exit Function
 
@@ -293,7 +292,7 @@ Erro_Executar_SQL:
 		
 		' Only the selected state enables the controls for choosing the reference database. Any
 		' other checkbox value disables them.
-		If chkAtuDicion.Value = PCPegaValue.VALUE_SELECTED Then
+		If chkAtuDicion.Value = VBRUN.CheckBoxConstants.vbChecked Then
 			frBDEstrutura.Enabled = True
 			cmdBuscaBDEstrutura.Enabled = True
 			lblBDEstrut.Enabled = True

@@ -200,7 +200,7 @@ Partial Friend Class ATU_ConvBD
 		'Picture1
 		'
 		Me.Picture1.BackColor = System.Drawing.Color.White
-		Me.Picture1.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+		Me.Picture1.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
 		Me.Picture1.Controls.Add(Me.Label2)
 		Me.Picture1.Controls.Add(Me.Label3)
 		Me.Picture1.Dock = System.Windows.Forms.DockStyle.Top
@@ -215,7 +215,7 @@ Partial Friend Class ATU_ConvBD
 		'
 		Me.Label2.AutoSize = true
 		Me.Label2.BackColor = System.Drawing.SystemColors.Control
-		Me.Label2.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+		Me.Label2.BackStyle = VBLibrary.VB6BackStyleConstants.vbTransparent
 		Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
 		Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.Label2.Location = New System.Drawing.Point(12, 8)
@@ -228,7 +228,7 @@ Partial Friend Class ATU_ConvBD
 		'
 		Me.Label3.AutoSize = true
 		Me.Label3.BackColor = System.Drawing.SystemColors.Control
-		Me.Label3.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+		Me.Label3.BackStyle = VBLibrary.VB6BackStyleConstants.vbTransparent
 		Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
 		Me.Label3.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.Label3.Location = New System.Drawing.Point(24, 28)
@@ -279,7 +279,7 @@ Partial Friend Class ATU_ConvBD
 		'lblTpBanco
 		'
 		Me.lblTpBanco.BackColor = System.Drawing.SystemColors.Control
-		Me.lblTpBanco.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+		Me.lblTpBanco.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
 		Me.lblTpBanco.Font = New System.Drawing.Font("Microsoft Sans Serif", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
 		Me.lblTpBanco.ForeColor = System.Drawing.Color.Blue
 		Me.lblTpBanco.Location = New System.Drawing.Point(195, 324)
@@ -302,7 +302,7 @@ Partial Friend Class ATU_ConvBD
 		'lblBDVersao
 		'
 		Me.lblBDVersao.BackColor = System.Drawing.SystemColors.Control
-		Me.lblBDVersao.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+		Me.lblBDVersao.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
 		Me.lblBDVersao.Font = New System.Drawing.Font("Microsoft Sans Serif", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
 		Me.lblBDVersao.ForeColor = System.Drawing.Color.Blue
 		Me.lblBDVersao.Location = New System.Drawing.Point(270, 300)
@@ -325,7 +325,7 @@ Partial Friend Class ATU_ConvBD
 		'lblServPack
 		'
 		Me.lblServPack.BackColor = System.Drawing.SystemColors.Control
-		Me.lblServPack.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+		Me.lblServPack.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
 		Me.lblServPack.Font = New System.Drawing.Font("Microsoft Sans Serif", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0,Byte))
 		Me.lblServPack.ForeColor = System.Drawing.Color.Blue
 		Me.lblServPack.Location = New System.Drawing.Point(270, 276)

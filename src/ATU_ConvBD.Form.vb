@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports ADODB
 Imports VBLibrary.VB6Methods
-Imports VBLibrary.VB6VariantMethods
 
 Partial Friend Class ATU_ConvBD
 	Inherits VBLibrary.VB6Form

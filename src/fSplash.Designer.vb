@@ -137,7 +137,7 @@ Partial Class fSplash
         '
         'fSplash
         '
-        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.FixedSingle
+        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.vbFixedSingle
         Me.ClientSize = New System.Drawing.Size(551, 246)
         Me.ControlBox = False
         Me.Controls.Add(Me.Frame1)

@@ -439,12 +439,10 @@ Namespace VBLibrary
 
     Public Enum VB6BorderStyleConstants
         vbFixedSingle = 1
-        FixedSingle = 1
     End Enum
 
     Public Enum VB6BackStyleConstants
         vbTransparent = 0
-        Transparent = 0
     End Enum
 
     Public Module VB6Methods
@@ -489,9 +487,6 @@ Namespace VBLibrary
         End Property
     End Module
 
-    Public Module VB6VariantMethods
-    End Module
-
 End Namespace
 
 Namespace VBLibrary.VBRUN
@@ -512,20 +507,6 @@ Namespace VBLibrary.VBRUN
 
     Public Enum FormBorderStyleConstants
         vbFixedSingle = 1
-        FixedSingle = 1
-    End Enum
-
-End Namespace
-
-Namespace VBLibrary.VB6
-
-    Public Enum PCMouseConstants
-        MOUSEPOINTER_DEFAULT = 0
-        MOUSEPOINTER_HOURGLASS = 11
-    End Enum
-
-    Public Enum PCPegaValue
-        VALUE_SELECTED = 1
     End Enum
 
 End Namespace
