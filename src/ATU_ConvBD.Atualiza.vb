@@ -203,13 +203,13 @@ ErroAtualiza:
 			
 			' Only tables whose Attributes share no bit with this mask are changed; every other
 			' table is left as it is.
-			If (ltbsConv.Item(lintI).Attributes And -2147483646) = 0 Then
+			If (ltbsConv.Item(lintI).Attributes And DB_SYSTEMOBJECT) = 0 Then
 				
 				' Para todos os campos TEXTO e MEMO
 				' alterar para aceitar NULL
 				For lintC = 0 To ltbsConv.Item(lintI).Fields.Count - 1
 					
-					If ltbsConv.Item(lintI).Fields.Item(lintC).Type = 10 Or ltbsConv.Item(lintI).Fields.Item(lintC).Type = 12 Then
+					If ltbsConv.Item(lintI).Fields.Item(lintC).Type = TDB_VChar Or ltbsConv.Item(lintI).Fields.Item(lintC).Type = TDB_LVChar Then
 						ltbsConv.Item(lintI).Fields.Item(lintC).AllowZeroLength = True
 					End If
 					

@@ -249,20 +249,20 @@ L1:
         ' unchanged, even when empty. For example, type 3 with "" gives NULL and type 10 with
         ' "abc" gives "abc" in single quotes after CR_fCheckTexto.
         Select Case pTipo
-            Case 3, 4
+            Case TDB_SInteger, TDB_Inteiro
                 If (pCampo = "") Then
                     lsCampo1 = "NULL"
                 Else
                     lsCampo1 = pCampo
                 End If
-            Case 6, 7
+            Case TDB_Decimal, TDB_Numerico
                 If (pCampo = "") Then
                     lsCampo1 = "NULL"
                 Else
                     ' Types 6 and 7 go through CR_fDesformatVlr before they are used as a literal.
                     lsCampo1 = oLib.CR_fDesformatVlr(pCampo)
                 End If
-            Case 10
+            Case TDB_VChar
                 If pCampo = "" Then
                     lsCampo1 = "NULL"
                 Else
@@ -456,8 +456,8 @@ L1:
         On Error Resume Next
 
         If Not IsNothing(STRU.Cnx) Then
-            ' State 1 is adStateOpen. Only an open connection is closed.
-            If (STRU.Cnx.State = 1) Then
+            ' Only an open connection is closed.
+            If (STRU.Cnx.State = ADODB.ObjectStateEnum.adStateOpen) Then
                 Call STRU.Cnx.Close()
             End If
         End If

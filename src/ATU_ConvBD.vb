@@ -160,8 +160,8 @@ Partial Friend Class ATU_ConvBD
                     lsTipo = "DATETIME"
                 Case TDB_VChar
                     lsTipo = "NVARCHAR(" & pTam & ")"
-                ' On SQL Server, code 11 gives the same type text as TDB_Blob.
-                Case 11
+                ' TDB_Blob is already taken by the first case above, so this one is never reached.
+                Case TDB_Blob
                     lsTipo = "BLOB"  'ver alteracao DBATU3010 (variavel 'sTipo' Null)
                 Case TDB_LVChar, 13, 14
                     lsTipo = "NVARCHAR(2000)"

@@ -126,9 +126,8 @@ Aberto_error:
 		' Seleciona Acao de acordo com o botao clicado
 		Select Case Button.Key
 			Case "SAI" 'SAIR                  
-				' A state of 1 means the ADODB connection is open, so closing is skipped when it
-				' is already closed.
-				If HCNX.Cnx.State = 1 Then
+				' Closing is skipped when the connection is already closed.
+				If HCNX.Cnx.State = ADODB.ObjectStateEnum.adStateOpen Then
 					HCNX.Cnx.Close()
 					HCNX.BDAberto = False
 				End If

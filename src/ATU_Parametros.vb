@@ -35,7 +35,7 @@ Friend Partial Class ATU_Parametros
         ' "SERV=12 DIC=S".
         I_sCommand = "SERV=" & Trim(txNroServico.Text)
 
-        If chkAtualizaDicionario.Value = 1 Then
+        If chkAtualizaDicionario.Value = VBRUN.CheckBoxConstants.vbChecked Then
             I_sCommand = I_sCommand & " DIC=S"
         Else
             I_sCommand = I_sCommand & " DIC=N"
