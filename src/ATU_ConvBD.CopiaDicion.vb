@@ -27,8 +27,7 @@ Partial Friend Class ATU_ConvBD
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_TABELA"
         ' The second argument is the starting point of this table's share of the bar: 0, 15, 30,
         ' 45, 60, 75 and 90 for the seven tables in order. The return value is ignored.
-        If oProgresso.CR_SetProgresso("", 0) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 0)
 
         Dim J As Integer
         Dim RSS As ADODB.Recordset
@@ -43,8 +42,7 @@ Partial Friend Class ATU_ConvBD
             ' J counts the rows of the current table for the progress display and restarts at zero
             ' for each table.
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 0) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 0)
 
             ' The INSERT has no column list, so the values below must follow the exact column
             ' order of DCN_TABELA in the target. Adding, removing or reordering a line shifts
@@ -80,8 +78,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_CAMPO"
-        If oProgresso.CR_SetProgresso("", 15) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 15)
 
         J = 0
 
@@ -92,8 +89,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 15) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 15)
 
             ' Values must follow the column order of DCN_CAMPO in the target.
             SQL = "INSERT INTO DCN_CAMPO "
@@ -120,8 +116,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_INDICE"
-        If oProgresso.CR_SetProgresso("", 30) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 30)
 
         J = 0
 
@@ -132,8 +127,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 30) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 30)
 
             ' Values must follow the column order of DCN_INDICE in the target.
             SQL = "INSERT INTO DCN_INDICE "
@@ -152,8 +146,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_CMPINDICE"
-        If oProgresso.CR_SetProgresso("", 45) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 45)
 
         J = 0
 
@@ -164,8 +157,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 45) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 45)
 
             ' Values must follow the column order of DCN_CMPINDICE in the target.
             SQL = "INSERT INTO DCN_CMPINDICE "
@@ -183,8 +175,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_TIPODADO"
-        If oProgresso.CR_SetProgresso("", 60) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 60)
 
         J = 0
 
@@ -195,8 +186,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 60) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 60)
 
             SQL = "INSERT INTO DCN_TIPODADO "
             SQL = SQL & "VALUES ("
@@ -211,8 +201,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_RELATORIO"
-        If oProgresso.CR_SetProgresso("", 75) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 75)
 
         J = 0
 
@@ -223,8 +212,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 75) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 75)
 
             SQL = "INSERT INTO DCN_RELATORIO "
             SQL = SQL & "VALUES ("
@@ -239,8 +227,7 @@ Partial Friend Class ATU_ConvBD
         Loop
 
         oProgresso.CR_iTituloProcesso = "Copiando...DCN_IMPORTACAO"
-        If oProgresso.CR_SetProgresso("", 90) Then
-        End If
+        Call oProgresso.CR_SetProgresso("", 90)
 
         J = 0
 
@@ -251,8 +238,7 @@ Partial Friend Class ATU_ConvBD
         Do While Not RSS.EOF
 
             J = J + 1
-            If oProgresso.CR_SetProgresso(CStr(J), 90) Then
-            End If
+            Call oProgresso.CR_SetProgresso(CStr(J), 90)
 
             SQL = "INSERT INTO DCN_IMPORTACAO "
             SQL = SQL & "VALUES ("

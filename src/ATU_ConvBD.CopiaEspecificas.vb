@@ -16,7 +16,7 @@ Partial Friend Class ATU_ConvBD
         Dim mInserts As String = ""
         MousePointer = VBRUN.MousePointerConstants.vbHourglass
         DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
-        Dim mRetProgresso As Short = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 30)
         If DBAtuLib.I_iNroServico = 627 Then
             mSQL = "DELETE FROM " + mTab
             DBAtuLib.HCNX.Cnx.Execute(mSQL)
@@ -66,7 +66,7 @@ Partial Friend Class ATU_ConvBD
                 DBAtuLib.HCNX.Cnx.Execute(mInserts)
             End If
         End If
-        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 100)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 100)
         fDBCopiaTabPrivativas627 = True
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault
@@ -89,7 +89,7 @@ error_Renamed:
         Dim mInserts As String = ""
         MousePointer = VBRUN.MousePointerConstants.vbHourglass
         DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
-        Dim mRetProgresso As Short = DBAtuLib.oProgresso.CR_SetProgresso("", 60)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 60)
         ' For services 23 and 699 the target is cleared first, so the emptiness check below always
         ' passes and the table is reloaded from the template. For any other service, existing rows
         ' are kept and the copy is skipped.
@@ -112,7 +112,7 @@ error_Renamed:
                 mInserts = "Begin "
             End If
             Dim mContador As Short = 0
-            mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 60)
+            Call DBAtuLib.oProgresso.CR_SetProgresso("", 60)
             Do While Not rs.EOF
                 mCont = mCont + 1
                 ' The INSERT has no column list, so the template fields must appear here in the
@@ -178,7 +178,7 @@ error_Renamed:
                 End If
             End If
         End If
-        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 100)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 100)
         fDBCopiaTabPrivativas699 = True
 error_Exit:
         ' Reached on both success and error, so the hourglass is always reset.
@@ -201,7 +201,6 @@ error_Renamed:
         Dim mCont As Integer
         Dim mTab As String = ""
         Dim mInserts As String = ""
-        Dim mRetProgresso As Short
         MousePointer = VBRUN.MousePointerConstants.vbHourglass
         For i As Short = 1 To 7
             Select Case i
@@ -221,7 +220,7 @@ error_Renamed:
                     mTab = "NVLIDMLE"
             End Select
             DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
-            mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+            Call DBAtuLib.oProgresso.CR_SetProgresso("", 30)
             ' Reset for each table, so the error message reports the row reached within the table
             ' that failed.
             mCont = 0
@@ -235,7 +234,7 @@ error_Renamed:
                     mInserts = "Begin "
                 End If
                 Dim mContador As Short = 0
-                mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+                Call DBAtuLib.oProgresso.CR_SetProgresso("", 30)
                 Do While Not rs.EOF
                     mCont = mCont + 1
                     mInserts = mInserts + "INSERT INTO " + mTab
@@ -278,7 +277,7 @@ error_Renamed:
                 End If
             End If
         Next
-        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 100)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 100)
         fDBCopiaTabPrivativas857 = True
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault
@@ -303,7 +302,7 @@ error_Renamed:
         Dim mInserts As String = ""
         MousePointer = VBRUN.MousePointerConstants.vbHourglass
         DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
-        Dim mRetProgresso As Short = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 30)
         mSQL = "SELECT * FROM " + mTab
         rs = DBAtuLib.HCNX.Cnx.Execute(mSQL, , 0)
         If rs.EOF Then
@@ -314,7 +313,7 @@ error_Renamed:
                 mInserts = "Begin "
             End If
             Dim mContador As Short = 0
-            mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 30)
+            Call DBAtuLib.oProgresso.CR_SetProgresso("", 30)
             Do While Not rs.EOF
                 mCont = mCont + 1
                 mInserts = mInserts + "INSERT INTO " + mTab
@@ -360,7 +359,7 @@ error_Renamed:
         ' handler, so this table is not attempted.
         mTab = "SAU_CIPA_DIMEN"
         DBAtuLib.oProgresso.CR_iTituloProcesso = "Copiando..." + mTab
-        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 60)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 60)
         mCont = 0
         mSQL = "SELECT * FROM " + mTab
         rs = DBAtuLib.HCNX.Cnx.Execute(mSQL, , 0)
@@ -372,7 +371,7 @@ error_Renamed:
                 mInserts = "Begin "
             End If
             Dim mContador As Short = 0
-            mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 60)
+            Call DBAtuLib.oProgresso.CR_SetProgresso("", 60)
             Do While Not rs.EOF
                 mCont = mCont + 1
                 mInserts = mInserts + "INSERT INTO " + mTab
@@ -418,7 +417,7 @@ error_Renamed:
                 End If
             End If
         End If
-        mRetProgresso = DBAtuLib.oProgresso.CR_SetProgresso("", 100)
+        Call DBAtuLib.oProgresso.CR_SetProgresso("", 100)
         fDBCopiaTabPrivativas659 = True
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault

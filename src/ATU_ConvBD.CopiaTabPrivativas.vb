@@ -30,10 +30,7 @@ Partial Friend Class ATU_ConvBD
 		' through.
 		MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		' The Boolean returned by CR_SetProgresso is not acted on; the empty If only discards it.
-		' The same holds for every progress call below.
-		If oProgresso.CR_SetProgresso("", 8) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 8)
 		'Característica do Cabeçalho
 		mSQL = "DELETE FROM " & mTabela
 		HCNX.Cnx.Execute(mSQL)
@@ -41,8 +38,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 8) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 8)
 			' VALUES are positional, with no column list. The customer table must have exactly
 			' these columns in this order. An added or reordered column makes the INSERT fail or
 			' fills the wrong column. The same holds for every INSERT below except
@@ -65,8 +61,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "SITUACAO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		HCNX.Cnx.Execute(mSQL)
@@ -74,8 +69,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 16) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 16)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -87,8 +81,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "RUBHOMLG"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -102,8 +95,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 16) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 16)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -116,8 +108,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPAFHNET"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -128,8 +119,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 16) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 16)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -142,8 +132,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "VINCULO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 24) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 24)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		' Always replaced in full, regardless of I_iNroServico or existing rows.
@@ -152,8 +141,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 24) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 24)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -165,8 +153,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "MOVREMAG"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 32) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 32)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -177,8 +164,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 32) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 32)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -191,8 +177,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "FGCAURES"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 40) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 40)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -203,8 +188,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 40) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 40)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -217,8 +201,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "CATEGTRA"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 48) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 48)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -230,8 +213,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 48) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 48)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -244,8 +226,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TABOCOR"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 56) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 56)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -256,8 +237,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 56) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 56)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -270,8 +250,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TABCDREC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 64) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 64)
 		mContador = 0
 		mSQL = "SELECT * FROM " & mTabela
 		mRS = HCNX.Cnx.Execute(mSQL, , 0)
@@ -282,8 +261,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 64) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 64)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -296,8 +274,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "GRL_INFOR_ALVO_N"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 72) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 72)
 		mContador = 0
 		' Only rows with griPropSentenca = 1 and griTipoBanco below 10 are replaced; every other
 		' customer row is kept. The SELECT below must use the same filter, or rows would be
@@ -312,8 +289,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 72) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 72)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("griCodInfAlvo").Value, 10)
@@ -326,8 +302,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "GRL_INFALVO_CLAUSULA"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 80) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 80)
 		mContador = 0
 		' The subquery reads the customer's GRL_INFOR_ALVO_N as the previous block left it, so
 		' this block must stay after that one. Only clause rows whose target code is in the
@@ -344,8 +319,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 80) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 80)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("griCodInfAlvo").Value, 10)
@@ -359,8 +333,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "REGINTERNO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 88) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 88)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		' Always replaced in full. Customer-added rows in REGINTERNO do not survive the upgrade.
@@ -369,8 +342,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 88) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 88)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("rgiCodigo").Value, 10)
@@ -382,8 +354,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "SIS_RECURSO_SISTEMA"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 96) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 96)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		' Always replaced in full from the structure database.
@@ -392,8 +363,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 96) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 96)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo(0 & mRS.Fields("NroModulo").Value, 3)
@@ -413,8 +383,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "TRN_ATRIBUTO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 97) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 97)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		' Always replaced in full from the structure database.
@@ -423,8 +392,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 97) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 97)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo(0 & mRS.Fields("atrCodAtributo").Value, 3)
@@ -444,8 +412,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		mTabela = "RBSOCIAL"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		' For these I_iNroServico values the table is emptied first, so the empty check below
 		' always passes and the table is refilled from the structure database. For any other value
@@ -466,8 +433,7 @@ Partial Friend Class ATU_ConvBD
 			' connection.
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 97) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 97)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -480,8 +446,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TBPAISES"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 29 Or I_iNroServico = 787 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -496,8 +461,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -511,8 +475,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPLOGRAD"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 34 Or I_iNroServico = 803 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -527,8 +490,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -542,8 +504,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "MOVESOC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 775 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -558,8 +519,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -572,8 +532,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPRSESOC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 35 Or I_iNroServico = 808 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -588,8 +547,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -602,8 +560,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPDPESOC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 28 Or I_iNroServico = 775 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -618,8 +575,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -632,8 +588,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "CATTRAES"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 34 Or I_iNroServico = 803 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -648,8 +603,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -662,8 +616,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TABOCESO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -678,8 +631,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -692,8 +644,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "SITGRCAT"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -708,8 +659,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -722,8 +672,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "LOCALATG"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -752,8 +701,7 @@ Partial Friend Class ATU_ConvBD
 				' can stay below the size of the structure table.
 				If VBLibrary.VB6Methods.Len6(mRS.Fields("cadCodDetAssunto").Value) > 3 Then
 					mContador = mContador + 1
-					If oProgresso.CR_SetProgresso(mContador, 98) Then
-					End If
+					Call oProgresso.CR_SetProgresso(mContador, 98)
 					mSQL = "INSERT INTO " & mTabela
 					mSQL = mSQL & " VALUES ("
 					mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -767,8 +715,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "AGCAUAC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -798,8 +745,7 @@ Partial Friend Class ATU_ConvBD
 				mRSAux = HCNX.Cnx.Execute(mSQL, , 0)
 				If mRSAux.EOF Then
 					mContador = mContador + 1
-					If oProgresso.CR_SetProgresso(mContador, 98) Then
-					End If
+					Call oProgresso.CR_SetProgresso(mContador, 98)
 					mSQL = "INSERT INTO " & mTabela
 					mSQL = mSQL & " VALUES ("
 					mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -813,8 +759,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "AGCAUDC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -838,8 +783,7 @@ Partial Friend Class ATU_ConvBD
 				mRSAux = HCNX.Cnx.Execute(mSQL, , 0)
 				If mRSAux.EOF Then
 					mContador = mContador + 1
-					If oProgresso.CR_SetProgresso(mContador, 98) Then
-					End If
+					Call oProgresso.CR_SetProgresso(mContador, 98)
 					mSQL = "INSERT INTO " & mTabela
 					mSQL = mSQL & " VALUES ("
 					mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -853,8 +797,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "FTRSMATR"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		' This table has the widest forced refresh list of all blocks: eight I_iNroServico values.
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Or I_iNroServico = 34 Or I_iNroServico = 806 Or I_iNroServico = 35 Or I_iNroServico = 808 Or I_iNroServico = 814 Then
@@ -870,8 +813,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -894,8 +836,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "NATLESAO"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		'* NO eSocial na parte 2, este arquivo vai para a T053
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Then
@@ -911,8 +852,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -925,8 +865,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "MOTAFAES"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		' This DELETE runs unconditionally, unlike the forced deletes in the blocks around it. The
 		' empty check below therefore always passes, and MOTAFAES is refilled on every run.
@@ -941,8 +880,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -955,8 +893,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPACTRAB"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 25 Or I_iNroServico = 739 Or I_iNroServico = 777 Or I_iNroServico = 34 Or I_iNroServico = 806 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -971,8 +908,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -991,8 +927,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "PROCDIAG"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 35 Or I_iNroServico = 808 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -1007,8 +942,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1027,8 +961,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "ATPEINES"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 35 Or I_iNroServico = 808 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -1043,8 +976,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1063,8 +995,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TRCAEXSI"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		' The forced refresh list here differs from the neighbouring blocks and includes 36 and
 		' 817.
@@ -1081,8 +1012,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1102,8 +1032,7 @@ Partial Friend Class ATU_ConvBD
 
 		mTabela = "PRPLADOC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 33 Or I_iNroServico = 798 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -1118,8 +1047,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1139,8 +1067,7 @@ Partial Friend Class ATU_ConvBD
 
 		mTabela = "TPBNPRPP"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 34 Or I_iNroServico = 803 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -1155,8 +1082,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1175,8 +1101,7 @@ Partial Friend Class ATU_ConvBD
 		End If
 		mTabela = "TPCEBNPR"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		If I_iNroServico = 34 Or I_iNroServico = 803 Then
 			mSQL = "DELETE FROM " & mTabela
@@ -1191,8 +1116,7 @@ Partial Friend Class ATU_ConvBD
 			mRS = STRU.Cnx.Execute(mSQL, , 0)
 			Do While Not mRS.EOF
 				mContador = mContador + 1
-				If oProgresso.CR_SetProgresso(mContador, 98) Then
-				End If
+				Call oProgresso.CR_SetProgresso(mContador, 98)
 				mSQL = "INSERT INTO " & mTabela
 				mSQL = mSQL & " VALUES ("
 				mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1214,8 +1138,7 @@ Partial Friend Class ATU_ConvBD
 		If I_iNroServico = 34 Or I_iNroServico = 803 Or I_iNroServico = 572 Then
 			mTabela = "TIPO_AFASTAMENTO"
 			oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-			If oProgresso.CR_SetProgresso("", 16) Then
-			End If
+			Call oProgresso.CR_SetProgresso("", 16)
 			mContador = 0
 			'* Inclui Tipo Afastamento 42 (Cessao/Requisição) para o eSocial
 			mSQL = "DELETE FROM TIPO_AFASTAMENTO WHERE tafTipoAfastamento ='42'"
@@ -1227,8 +1150,7 @@ Partial Friend Class ATU_ConvBD
 				mRSAux = HCNX.Cnx.Execute(mSQL, , 0)
 				If mRSAux.EOF Then
 					mContador = mContador + 1
-					If oProgresso.CR_SetProgresso(mContador, 98) Then
-					End If
+					Call oProgresso.CR_SetProgresso(mContador, 98)
 					' Unlike the other blocks, this INSERT names its columns. Column order in the
 					' customer table does not matter here, but every listed column must exist in
 					' it.
@@ -1273,8 +1195,7 @@ Partial Friend Class ATU_ConvBD
 		' Always replaced in full. A structure table with no rows leaves the customer table empty.
 		mTabela = "TPFORNEC"
 		oProgresso.CR_iTituloProcesso = "Copiando..." & mTabela
-		If oProgresso.CR_SetProgresso("", 16) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 16)
 		mContador = 0
 		mSQL = "DELETE FROM " & mTabela
 		HCNX.Cnx.Execute(mSQL)
@@ -1282,8 +1203,7 @@ Partial Friend Class ATU_ConvBD
 		mRS = STRU.Cnx.Execute(mSQL, , 0)
 		Do While Not mRS.EOF
 			mContador = mContador + 1
-			If oProgresso.CR_SetProgresso(mContador, 16) Then
-			End If
+			Call oProgresso.CR_SetProgresso(mContador, 16)
 			mSQL = "INSERT INTO " & mTabela
 			mSQL = mSQL & " VALUES ("
 			mSQL = mSQL & fChecaCampo("" & mRS.Fields("cadCodDetAssunto").Value, 10)
@@ -1295,8 +1215,7 @@ Partial Friend Class ATU_ConvBD
 		Loop
 		' Progress reaches 100 only on the success path; after an error it stays at the last
 		' block's value.
-		If oProgresso.CR_SetProgresso("", 100) Then
-		End If
+		Call oProgresso.CR_SetProgresso("", 100)
 		' Set only after every block has finished; an error before this line leaves the result
 		' False.
 		fDBCopiaTabPrivativas = True

@@ -144,7 +144,7 @@ Erro_Botao_Exit:
 Erro_Botao: 
 		
 		
-		Dim switchVar As Short = oErr.CR_ExibeErros((Err.Number), Err.Description, 16, "Operação", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Operação", 0)
 		
 		Resume Erro_Botao_Exit
 		Resume
@@ -152,7 +152,6 @@ Erro_Botao:
 	
 	Private Sub Form_Load() Handles MyBase.Load
 		
-		Dim lRetorno As Short ' PRD-04569
 		Dim lsUsuarioControle As String = ""
 		
 		Me.Top = (VisualBasic6_Support.Screen6.Height - Me.Height) / 2
@@ -165,7 +164,7 @@ Erro_Botao:
 		CRTBAR1.CR_SetBarra("0")
 		
 		' Testa se usuário tem restrição
-		lRetorno = DBAtuLib.oFAD.CR_fGetOpcaoModulo(9, 3, lsUsuarioControle)
+		Call DBAtuLib.oFAD.CR_fGetOpcaoModulo(9, 3, lsUsuarioControle)
 		' Only an option value of exactly "1", after trimming, marks the user as restricted.
 		If Trim(lsUsuarioControle) = "1" Then
 			UsuarioControle = True

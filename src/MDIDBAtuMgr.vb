@@ -78,9 +78,7 @@ Friend Class MDIDBAtuMgr
 
         Select Case Index
             Case 0
-                Dim iHelp As Short
-
-                iHelp = CR77LibHHelp.HtmlHelp(FMDI.hWnd, App6.HelpFile, 15, FMDI.HelpContextID)
+                Call CR77LibHHelp.HtmlHelp(FMDI.hWnd, App6.HelpFile, 15, FMDI.HelpContextID)
 
             Case 2
                 fSplash.Show(1, Nothing)
