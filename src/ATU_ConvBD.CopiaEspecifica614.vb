@@ -293,7 +293,7 @@ Partial Friend Class ATU_ConvBD
         '
         Call oProgresso.CR_SetProgresso("", 100)
         '
-Exit_Renamed:
+ProcFim:
         ' Reached on success and, through Resume, after an error, so the hourglass is always
         ' cleared.
         MousePointer = VBRUN.MousePointerConstants.vbDefault
@@ -302,6 +302,6 @@ L1:
         VB6Methods.MsgBox6("(" & CStr(Err.Number) & ")-" & Err.Description, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 614")
         ' Set after the message, so the caller sees False once the user has closed the box.
         fDBCopiaTabPrivativas614 = False
-        Resume Exit_Renamed
+        Resume ProcFim
     End Function
 End Class

@@ -9,7 +9,7 @@ Partial Friend Class ATU_ConvBD
     ''' empty; service 627 clears it first. Returns False after showing the error in a message box.
     ''' </summary>
     Private Function fDBCopiaTabPrivativas627() As Boolean
-        On Error GoTo error_Renamed
+        On Error GoTo error_Handler
         Dim mSQL As String = ""
         Dim rs As Recordset
         Dim mTab As String = "TPLOGRAD"
@@ -71,7 +71,7 @@ Partial Friend Class ATU_ConvBD
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Function
-error_Renamed:
+error_Handler:
         VB6Methods.MsgBox6("(" & Err().Number & ")-" & Err().Description, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 627")
         fDBCopiaTabPrivativas627 = False
         Resume error_Exit
@@ -81,7 +81,7 @@ error_Renamed:
     ''' empty. Returns False after showing the error in a message box.
     ''' </summary>
     Private Function fDBCopiaTabPrivativas699() As Boolean
-        On Error GoTo error_Renamed
+        On Error GoTo error_Handler
         Dim mSQL As String = ""
         Dim rs As Recordset
         Dim mCont As Integer = 0
@@ -184,7 +184,7 @@ error_Exit:
         ' Reached on both success and error, so the hourglass is always reset.
         MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Function
-error_Renamed:
+error_Handler:
         VB6Methods.MsgBox6("(" & Err().Number & ")-" & Err().Description, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 699")
         fDBCopiaTabPrivativas699 = False
         Resume error_Exit
@@ -195,7 +195,7 @@ error_Renamed:
     ''' no delete step here.
     ''' </summary>
     Private Function fDBCopiaTabPrivativas857() As Boolean
-        On Error GoTo error_Renamed
+        On Error GoTo error_Handler
         Dim mSQL As String = ""
         Dim rs As Recordset
         Dim mCont As Integer
@@ -282,7 +282,7 @@ error_Renamed:
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Function
-error_Renamed:
+error_Handler:
         ' Adds Erl() and the row counter to the message to help find the failing statement and
         ' record.
         VB6Methods.MsgBox6("(" & Err().Number & ")-" & Err().Description & " Lin.: " & Erl() & " Cont.: " & mCont, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 857")
@@ -294,7 +294,7 @@ error_Renamed:
     ''' progress bar moves to 30, then 60, then 100.
     ''' </summary>
     Private Function fDBCopiaTabPrivativas659() As Boolean
-        On Error GoTo error_Renamed
+        On Error GoTo error_Handler
         Dim mSQL As String = ""
         Dim rs As Recordset
         Dim mCont As Integer = 0
@@ -422,7 +422,7 @@ error_Renamed:
 error_Exit:
         MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Function
-error_Renamed:
+error_Handler:
         VB6Methods.MsgBox6("(" & Err().Number & ")-" & Err().Description, MsgBoxStyle.Critical, "Cópia das Tabelas Privativas Específica 659")
         fDBCopiaTabPrivativas659 = False
         Resume error_Exit
