@@ -1,8 +1,8 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports VBLIb
-Imports VBLIb.DAO
+Imports VBLib
+Imports VBLib.DAO
 Imports VBLibrary
 Imports ADODB
 Imports CRCfgMgr80
@@ -17,9 +17,6 @@ Imports VBRUN = VBLibrary.VBRUN
 Partial Friend Class ATU_ConvBD
     Inherits VBLibrary.VB6Form
 
-#Region "Código gerado pelo Windows Form Designer "
-#End Region 
-	
     Private Sub cmdAtualiza_Click() Handles cmdAtualiza.Click
 		
 		On Error GoTo ErroAtualiza

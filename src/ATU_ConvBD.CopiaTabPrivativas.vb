@@ -1,7 +1,3 @@
-#Region "Imports"
-
-#End Region
-
 Partial Friend Class ATU_ConvBD
 	Inherits VBLibrary.VB6Form
 
