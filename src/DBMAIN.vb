@@ -6,12 +6,10 @@ Module DBMAIN
         On Error GoTo L1
         Application.EnableVisualStyles()
 
-        Dim j As Short
         Dim sCommand As String
         Dim IPOSICAO, IPOSICAO2 As Short
 
         sCommand = Command()
-        j = -1
 
         ' Modal parameter screen. If it leaves I_sCommand empty, the program ends without opening
         ' the main window.
